@@ -2,6 +2,8 @@ Imports System.Reflection
 Imports System.Threading
 Imports Mono.Data.Sqlite
 
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>Runs the program's forms on a UI thread of their own and answers the dialogs they open.</summary>
 Public Module Support
     Public ReadOnly Folder As String = AppDomain.CurrentDomain.BaseDirectory
