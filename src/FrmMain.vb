@@ -1124,7 +1124,7 @@ loop1:
                 If (phno <> "") Then
                     intphonenumber = intphonenumber + 1
                 End If
-                lblphoneno.Text = intphonenumber + 1
+                lblphoneno.Text = intphonenumber
                 intsearched = intsearched + 1
                 lblsearched.Text = intsearched
                 lblname.Text = intname
@@ -1458,8 +1458,8 @@ loop1:
         ' The whole run executes on the UI thread; the form responds only through the DoEvents
         ' calls inside it.
         Superpages(txtkeywords.Text.Trim)
-        ' Set once Superpages returns, so it replaces any stop message left in rtburl.
-        rtburl.Text = "All data collected"
+        ' Set once Superpages returns, unless the run was stopped: the stop message stays.
+        If flgStop Then rtburl.Text = "All data collected"
     End Sub
 #End Region
 
