@@ -1,12 +1,7 @@
-Imports System.Net
-
 Public Class ExtractionTests
-    ' The directory stand-in, started once on a free port; the program's requests reach it through the proxy setting.
-    Private Shared ReadOnly Port As Integer = DirectoryStandIn.DirectoryServer.Start(0, IO.Path.Combine(Folder, "businesses.txt"))
-
     Public Sub New()
         FreshInstall()
-        WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", Port)
+        UseDirectoryStandIn()
     End Sub
 
     ''' <summary>Presses Start as a user in trial mode does: Continue trial in the dialog, message boxes answered.</summary>

@@ -28,6 +28,14 @@ Public Module Support
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
+    ' The directory stand-in, started once on a free port.
+    Private ReadOnly DirectoryPort As Integer = DirectoryStandIn.DirectoryServer.Start(0, IO.Path.Combine(Folder, "businesses.txt"))
+
+    ''' <summary>Points the program's requests at the directory stand-in through the proxy setting.</summary>
+    Public Sub UseDirectoryStandIn()
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("127.0.0.1", DirectoryPort)
+    End Sub
+
     ''' <summary>A fresh PostCard.mdb from the shipped schema, empty key files: the program as first installed.</summary>
     Public Sub FreshInstall()
         IO.File.Delete(IO.Path.Combine(Folder, "PostCard.mdb"))
