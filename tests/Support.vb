@@ -71,8 +71,13 @@ Public Module Support
         Return CType(form.Controls.Find(name, True)(0), T)
     End Function
 
+    ''' <summary>A field of the object, declared by its class or a base class.</summary>
     Public Function Member(ByVal target As Object, ByVal name As String) As Object
-        Return target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(target)
+        Dim type As Type = target.GetType()
+        While type.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public) Is Nothing
+            type = type.BaseType
+        End While
+        Return type.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(target)
     End Function
 
     ''' <summary>
@@ -97,7 +102,7 @@ Public Module Support
         Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs) Handles timer.Tick
             For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
                 If form.GetType().Name = "MessageBoxForm" Then
-                    Messages.Add(CStr(form.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form)))
+                    Messages.Add(CStr(Member(form, "msgbox_text")))
                     form.Close()
                 ElseIf form.Visible AndAlso seen.Add(form) AndAlso onForm IsNot Nothing Then
                     onForm(form)
