@@ -119,7 +119,7 @@ Public Module DirectoryServer
     End Function
 
     Private Function Html(ByVal text As String) As String
-        Return WebUtility.HtmlEncode(text)
+        Return WebUtility.HtmlEncode(text).Replace("&#39;", "'")
     End Function
 
     ''' <summary>A line of the data file: name|category|street|city|state|zip|phones|fax|web site|e-mails, lists split by ";".</summary>
