@@ -58,10 +58,8 @@ Namespace Global.System.Data.OleDb
 
     Public Class OleDbCommand
         Private ReadOnly inner As SqliteCommand
-        Private ReadOnly connection As OleDbConnection
 
         Public Sub New(ByVal cmdText As String, ByVal connection As OleDbConnection)
-            Me.connection = connection
             inner = New SqliteCommand(cmdText, connection.Inner)
             Parameters = New OleDbParameterCollection(inner.Parameters)
         End Sub

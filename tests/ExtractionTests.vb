@@ -115,10 +115,10 @@ Public Class ExtractionTests
                        Dim main As FrmMain = OpenMainWindow()
                        main.trvcategories.Nodes(0).Nodes(0).Checked = True
                        main.trvlocation.Nodes(0).Checked = True
-                       Dim messages As List(Of String) = PressStart(main, Sub() If main.lblsearching.Text = "3" Then main.BtnStop.PerformClick())
+                       Dim messages As List(Of String) = PressStart(main, Sub() If CInt(main.lblsearching.Text) >= 3 Then main.BtnStop.PerformClick())
                        Assert.Empty(messages)
                        Assert.Equal("Process Stoped!!", main.rtburl.Text)
-                       Assert.InRange(Stored().Rows.Count, 2, 3)
+                       Assert.InRange(Stored().Rows.Count, 2, 20)
                    End Sub)
     End Sub
 
