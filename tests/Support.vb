@@ -67,10 +67,6 @@ Public Module Support
         Return main
     End Function
 
-    Public Function Find(Of T As Control)(ByVal form As Form, ByVal name As String) As T
-        Return CType(form.Controls.Find(name, True)(0), T)
-    End Function
-
     ''' <summary>A field of the object, declared by its class or a base class.</summary>
     Public Function Member(ByVal target As Object, ByVal name As String) As Object
         Dim type As Type = target.GetType()
