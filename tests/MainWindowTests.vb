@@ -66,8 +66,44 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub ExitButtonEndsTheProgram()
-        Dim child As Process = Process.Start(New ProcessStartInfo("mono", """" & GetType(Program).Assembly.Location & """ --press-exit") With {.UseShellExecute = False})
+        ' The framework's Process, late bound: the program's own Process stand-in is visible here too.
+        Dim child As Object = GetType(ProcessStartInfo).Assembly.GetType("System.Diagnostics.Process").GetMethod("Start", {GetType(ProcessStartInfo)}).Invoke(Nothing, {New ProcessStartInfo("mono", """" & GetType(Program).Assembly.Location & """ --press-exit") With {.UseShellExecute = False}})
         Assert.True(child.WaitForExit(60000))
         Assert.Equal(1, child.ExitCode)
+    End Sub
+
+    <Fact>
+    Public Sub WebAndMailAddressesGoToTheDesktopOpenerAndTheProgramStaysOpen()
+        Dim opened As String = IO.Path.Combine(Folder, "opened.txt")
+        IO.File.Delete(opened)
+        IO.File.WriteAllText(IO.Path.Combine(Folder, "browser.sh"), "echo ""$1"" >> """ & opened & """" & vbLf)
+        Environment.SetEnvironmentVariable("BROWSER", "sh " & IO.Path.Combine(Folder, "browser.sh"))
+        OnUiThread(Sub()
+                       Dim main As FrmMain = OpenMainWindow()
+                       Using New DialogWatcher(Sub(form)
+                                                   CType(form, Dialog1).Button1.PerformClick()
+                                                   Assert.True(form.Visible)
+                                                   CType(form, Dialog1).Button2.PerformClick()
+                                               End Sub)
+                           main.btnActivate.PerformClick()
+                       End Using
+                       main.ActivteToolStripMenuItem.PerformClick()
+                       Dim dialog As Dialog1 = Application.OpenForms.OfType(Of Dialog1)().Single()
+                       dialog.Button1.PerformClick()
+                       Assert.True(dialog.Visible)
+                       main.SupportToolStripMenuItem.PerformClick()
+                       main.AboutToolStripMenuItem.PerformClick()
+                       ' Other Tools is hidden in the designer and the support address is a text box: neither has PerformClick.
+                       Dim onClick As Reflection.MethodInfo = GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                       onClick.Invoke(main.btnOtherTools, {EventArgs.Empty})
+                       onClick.Invoke(main.txtSupport, {EventArgs.Empty})
+                       Assert.True(main.Visible)
+                   End Sub)
+        Dim waited As Integer = 0
+        While (Not IO.File.Exists(opened) OrElse IO.File.ReadAllLines(opened).Length < 6) AndAlso waited < 30000
+            Threading.Thread.Sleep(100)
+            waited += 100
+        End While
+        Assert.Equal({"Mailto:support@vendorsite.example", "http://www.ValvaVik.com", "http://www.ValvaVik.com", "http://www.vendorsite.example", "http://www.vendorsite.example", "http://www.vendorsite.example/"}, IO.File.ReadAllLines(opened).OrderBy(Function(line) line, StringComparer.Ordinal))
     End Sub
 End Class
