@@ -93,7 +93,7 @@ Public Class MainWindowTests
                        Assert.True(dialog.Visible)
                        main.SupportToolStripMenuItem.PerformClick()
                        main.AboutToolStripMenuItem.PerformClick()
-                       ' Other Tools is hidden in the designer and the support address is a text box: neither has PerformClick.
+                       ' PerformClick does nothing for Other Tools, which the designer hides, and a text box has none.
                        Dim onClick As Reflection.MethodInfo = GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
                        onClick.Invoke(main.btnOtherTools, {EventArgs.Empty})
                        onClick.Invoke(main.txtSupport, {EventArgs.Empty})
