@@ -4,7 +4,7 @@ Imports System.Data.SqlClient
 Imports CrystalDecisions.CrystalReports
 
 Public Class Search
-    Dim dsSearch As DataSet
+    Dim dsSearch As New DataSet
     Private Sub BtnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnExit.Click
         Me.Close()
     End Sub
@@ -92,6 +92,7 @@ Public Class Search
 
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
         End Try
     End Sub
 
@@ -113,7 +114,7 @@ Public Class Search
         Dim speciality As String = ""
         Dim parameterValues As New List(Of String)
 
-        If txtCategory.Text = "" And txtLocation.Text = "" Then
+        If txtCategory.Text.Trim = "" And txtLocation.Text.Trim = "" Then
             MessageBox.Show("Please enter Keyword or Location/Zip for search.", "Postcard Lead Generator")
             Exit Sub
         End If

@@ -55,7 +55,8 @@ Public Class SearchTests
                        Find(search, "dentists", "")
                        Using watcher As New DialogWatcher()
                            Assert.Equal({"Loop Dental"}, Find(search, "", ""))
-                           Assert.Equal({"Please enter Keyword or Location/Zip for search."}, watcher.Messages)
+                           Assert.Equal({"Loop Dental"}, Find(search, "  ", " "))
+                           Assert.Equal({"Please enter Keyword or Location/Zip for search.", "Please enter Keyword or Location/Zip for search."}, watcher.Messages)
                        End Using
                    End Sub)
     End Sub
@@ -74,6 +75,7 @@ Public Class SearchTests
                                                               CType(Member(dialog, "openSaveButton"), Button).PerformClick()
                                                               asked += 1
                                                           End Sub)
+                           search.btnExportToCSV.PerformClick() ' before any search
                            Find(search, "pizza", "")
                            search.btnExportToCSV.PerformClick()
                            Assert.Equal("Pizza,Tony's Pizza,101 Adams St,Springfield,62701,IL,(217) 555-0101,http://tony.example" & vbCrLf &
@@ -81,7 +83,7 @@ Public Class SearchTests
                            Find(search, "dentists", "")
                            search.btnExportToCSV.PerformClick()
                            Assert.Equal("Dentists,Loop Dental,55 W Monroe St,Chicago,60603,IL,(312) 555-0302,http://loop.example" & vbCrLf, IO.File.ReadAllText(file))
-                           Assert.Equal({"File export Successfully!!", "File export Successfully!!"}, watcher.Messages)
+                           Assert.Equal({"Please Search the results for export the data in the CSV file.", "File export Successfully!!", "File export Successfully!!"}, watcher.Messages)
                        End Using
                        Assert.Equal(1, asked)
                    End Sub)
