@@ -190,13 +190,14 @@ Public Class FrmMain
     ''' the three ? markers.
     ''' </summary>
     Public Sub insertIntoUserInfo(ByVal LocationName As String, ByVal StateID As Integer, ByVal LocationURL As String)
+        Dim ObjCon As New OleDb.OleDbConnection
         Try
             LocationName = LocationName.Replace("'", """")
             ' PostCard.mdb is read from the executable's folder through the Jet 4.0 provider,
             ' which only runs in a 32-bit process.
             Dim strConnstring As String = Application.StartupPath & "\PostCard.mdb"
             Dim strCon As String = "Provider=Microsoft.Jet.OLEDB.4.0;data source=" & strConnstring
-            Dim ObjCon As New OleDb.OleDbConnection(strCon)
+            ObjCon = New OleDb.OleDbConnection(strCon)
             Dim ObjCmd As New OleDb.OleDbCommand("insert into  MstLocation(Location,StateID,LocationURL) values(?,?,?)", ObjCon)
             ObjCmd.Parameters.AddWithValue("@Location", LocationName)
             ObjCmd.Parameters.AddWithValue("@StateID", StateID)
@@ -206,6 +207,7 @@ Public Class FrmMain
             ObjCon.Close()
 
         Catch ex As Exception
+            ObjCon.Close()
             MessageBox.Show("Problem occurs while insert record")
         End Try
     End Sub
@@ -414,9 +416,9 @@ Public Class FrmMain
         str = str.Replace("Ĉ", "C")
         str = str.Replace("ĉ", "c")
 
-        str = System.Text.RegularExpressions.Regex.Replace(str, "&(amp;)?#34;", "\")
+        str = System.Text.RegularExpressions.Regex.Replace(str, "&(amp;)?#34;", """")
         str = System.Text.RegularExpressions.Regex.Replace(str, "&(amp;)?#96;", "'")
-        str = System.Text.RegularExpressions.Regex.Replace(str, "&(amp;)?#168;", "\")
+        str = System.Text.RegularExpressions.Regex.Replace(str, "&(amp;)?#168;", """")
         str = System.Text.RegularExpressions.Regex.Replace(str, "&(amp;)?#170;", "a")
         str = System.Text.RegularExpressions.Regex.Replace(str, "&(amp;)?#173;", "-")
         str = System.Text.RegularExpressions.Regex.Replace(str, "&(amp;)?#175;", "-")
@@ -493,12 +495,12 @@ Public Class FrmMain
         str = System.Text.RegularExpressions.Regex.Replace(str, "&(amp;)?#8216;", "'")
         str = System.Text.RegularExpressions.Regex.Replace(str, "&(amp;)?#8217;", "'")
         str = System.Text.RegularExpressions.Regex.Replace(str, "&(amp;)?#8218;", ",")
-        str = System.Text.RegularExpressions.Regex.Replace(str, "&(amp;)?#8220;", "\")
-        str = System.Text.RegularExpressions.Regex.Replace(str, "&(amp;)?#8221;", "\")
+        str = System.Text.RegularExpressions.Regex.Replace(str, "&(amp;)?#8220;", """")
+        str = System.Text.RegularExpressions.Regex.Replace(str, "&(amp;)?#8221;", """")
         str = System.Text.RegularExpressions.Regex.Replace(str, "&(amp;)?#8230;", "…")
         str = System.Text.RegularExpressions.Regex.Replace(str, "&(amp;)?#8240;", "%")
         str = System.Text.RegularExpressions.Regex.Replace(str, "&(amp;)?#8242;", "'")
-        str = System.Text.RegularExpressions.Regex.Replace(str, "&(amp;)?#8243;", "\")
+        str = System.Text.RegularExpressions.Regex.Replace(str, "&(amp;)?#8243;", """")
         str = System.Text.RegularExpressions.Regex.Replace(str, "&(amp;)?#8254;", "-")
         str = System.Text.RegularExpressions.Regex.Replace(str, "&(amp;)?#8260;", "/")
         str = System.Text.RegularExpressions.Regex.Replace(str, "&(amp;)?#8722;", "-")
@@ -570,7 +572,7 @@ Public Class FrmMain
 #Region "Superpages"
     ''' <summary>
     ''' With a keyword, searches it in every stored location; otherwise every checked subcategory in
-    ''' every checked city. Any exception ends the run without a message.
+    ''' every checked city. Any exception ends the run and leaves its message in the status box.
     ''' </summary>
     Public Sub Superpages(ByRef Keyword As String)
         Try
@@ -696,10 +698,9 @@ Public Class FrmMain
 
                         countpageno = CInt(strsource)
 
-                        ' CInt rounds to the nearest whole number, ties to even. 45 results give 3
-                        ' pages and 40 give 2.67, also 3; both fetch the first page plus PI=15 and
-                        ' PI=30.
-                        countpageno = CInt(countpageno / 15)
+                        ' Rounded up, so a last part page is read too: 45 results give 3 pages and
+                        ' 40 give 2.67, also 3; both fetch the first page plus PI=15 and PI=30.
+                        countpageno = CInt(Math.Ceiling(countpageno / 15))
 
                         If (flgStop = False) Then
 
@@ -775,16 +776,16 @@ loop1:
                     Else
                         strLocation = ""
                         For i As Integer = 0 To locarray.Count - 1
-                            ' GetCheck lists a state node before its children. A two-character
-                            ' Name, the state's sStateName, therefore sets strLocation for the
-                            ' city nodes that follow it.
+                            ' GetCheck lists a state node before its children, checked or not when
+                            ' a city under it is. A two-character Name, the state's sStateName,
+                            ' therefore sets strLocation for the city nodes that follow it.
                             If (locarray(i).ToString().Trim.Length = 2) Then
                                 strLocation = locarray(i).ToString().Trim
                             End If
                             slurl = locarray(i).ToString().Trim
-                            ' Only names longer than five characters are searched; state short
-                            ' names and other short names are passed over.
-                            If slurl.ToString().Trim.Length > 5 Then
+                            ' Only names longer than two characters are searched; state short
+                            ' names are passed over.
+                            If slurl.ToString().Trim.Length > 2 Then
                                 slurl = slurl.Trim
                                 For j As Integer = 0 To catarray.Count - 1
                                     If catarray(j) <> "" Then
@@ -860,7 +861,7 @@ loop1:
 
                                                 countpageno = CInt(strsource)
 
-                                                countpageno = CInt(countpageno / 15)
+                                                countpageno = CInt(Math.Ceiling(countpageno / 15))
 
                                                 If (flgStop = False) Then
                                                     rtburl.Text = "Process Stoped!!"
@@ -926,6 +927,8 @@ loop1:
                 Exit Sub
             End If
         Catch ex As Exception
+            rtburl.Text = ex.Message
+            flgStop = False
         End Try
 
     End Sub
@@ -1078,7 +1081,7 @@ loop1:
                 website = replaceStr(website)
                 If (website = "Visit Web Site") Then
                     Dim strcheck As String = ""
-                    website = getSubString(itemArr(1), "<a class=""url""", "http:")
+                    website = getSubString(If(itemArr.Length = 1, itemArr(0), itemArr(1)), "<a class=""url""", "http:")
                     website = replaceStr(website)
                 End If
                 If (website <> "") Then
@@ -1121,7 +1124,7 @@ loop1:
                 If (cname <> "N/A" And cname <> "") Then
                     intname = intname + 1
                 End If
-                If (phno <> "") Then
+                If (phno <> "N/A") Then
                     intphonenumber = intphonenumber + 1
                 End If
                 lblphoneno.Text = intphonenumber
@@ -1456,8 +1459,10 @@ loop1:
         lblwebsite.Text = "0"
         lblphoneno.Text = "0"
         ' The whole run executes on the UI thread; the form responds only through the DoEvents
-        ' calls inside it.
+        ' calls inside it, so Start is off until the run returns.
+        BtnStart.Enabled = False
         Superpages(txtkeywords.Text.Trim)
+        BtnStart.Enabled = True
         ' Set once Superpages returns, unless the run was stopped: the stop message stays.
         If flgStop Then rtburl.Text = "All data collected"
     End Sub
@@ -1649,10 +1654,12 @@ loop1:
     Private Function GetCheck(ByVal node As TreeNodeCollection) As ArrayList
         Dim catarray As New ArrayList
         For Each aTreeNode As TreeNode In node
-            If aTreeNode.Checked Then
+            Dim checkedBelow As ArrayList = GetCheck(aTreeNode.Nodes)
+            ' A node with checked nodes below it is listed too, ahead of them.
+            If aTreeNode.Checked Or checkedBelow.Count > 0 Then
                 catarray.Add(aTreeNode.Name)
             End If
-            catarray.AddRange(GetCheck(aTreeNode.Nodes))
+            catarray.AddRange(checkedBelow)
         Next
         Return catarray
     End Function

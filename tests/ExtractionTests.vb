@@ -42,11 +42,37 @@ Public Class ExtractionTests
         OnUiThread(Sub()
                        Dim main As FrmMain = OpenMainWindow()
                        main.trvcategories.Nodes(0).Checked = True ' Food: Pizza, Bakeries
-                       main.trvlocation.Nodes(1).Checked = True ' Texas: Austin, Dallas, Waco (too short a name to search)
+                       main.trvlocation.Nodes(1).Checked = True ' Texas: Austin, Dallas, Waco
                        Assert.Empty(PressStart(main))
                        Dim rows As DataTable = Stored()
-                       Assert.Equal({"Austin Pizza Garden", "Deep Ellum Pizza"}, rows.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("BName"))))
+                       Assert.Equal({"Austin Pizza Garden", "Deep Ellum Pizza", "Waco Pizza Barn"}, rows.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("BName"))))
                        Assert.Equal({"Pizza", "Austin", "TX"}, {CStr(rows.Rows(0)("Category")), CStr(rows.Rows(0)("Location")), CStr(rows.Rows(0)("State"))})
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ACityCheckedWithoutItsStateIsSearchedInThatState()
+        OnUiThread(Sub()
+                       Dim main As FrmMain = OpenMainWindow()
+                       main.trvcategories.Nodes(0).Nodes(0).Checked = True ' Pizza
+                       main.trvlocation.Nodes(1).Nodes(0).Checked = True ' Austin, Texas left unchecked
+                       Assert.Empty(PressStart(main))
+                       Assert.Equal({"Austin Pizza Garden", "Austin", "TX"}, Query("select BName, Location, State from MainScrapping").Rows(0).ItemArray)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AResultCountPastWholePagesReadsTheLastPartPageToo()
+        ' 16 results: a page of 15, then a page holding the 16th.
+        Dim data As String = IO.Path.Combine(Folder, "sixteen.txt")
+        IO.File.WriteAllLines(data, Enumerable.Range(1, 16).Select(Function(n) "Bakery " & n & "|Bakeries|" & n & " Clark St|Chicago|IL|60610|(312) 555-" & (1000 + n) & "||||"))
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("127.0.0.1", DirectoryStandIn.DirectoryServer.Start(0, data))
+        OnUiThread(Sub()
+                       Dim main As FrmMain = OpenMainWindow()
+                       main.trvcategories.Nodes(0).Nodes(1).Checked = True ' Bakeries
+                       main.trvlocation.Nodes(0).Checked = True ' Illinois
+                       Assert.Empty(PressStart(main))
+                       Assert.Equal(16, Stored().Rows.Count)
                    End Sub)
     End Sub
 

@@ -38,15 +38,18 @@ Public Class ParsingTests
     <Fact>
     Public Sub ListingsSplitTheAddressAndJoinThePhonesWithoutTheFax()
         OnUiThread(Sub()
+                       UseDirectoryStandIn()
                        Dim main As New FrmMain()
                        Dim listings() As String = main.getArray1("<b>All&nbsp;Listings</b>" &
                            "<h3 class=""n""><a href=""#"">Joe's Diner</a></h3><span class=""phonetxt"">(217) 555-0001</span><span class=""phonetxt"">(fax) (217) 555-0009</span>" &
                            "<span class=""phonetxt"">(217) 555-0002</span><p class=""address"">12 Main St<br/>Suite 4<br/>Springfield, IL <span class=""zipval""><span class=""postalCode"">62701</span></span></p>" &
-                           "<h3 class=""n""><a href=""#"">Sam's</a></h3><span class=""phonetxt"">(217) 555-0003</span><p class=""address"">Springfield, IL <span class=""zipval""><span class=""postalCode"">62702</span></span></p>", "<h3 class=")
+                           "<h3 class=""n""><a href=""#"">Sam's</a></h3><span class=""phonetxt"">(217) 555-0003</span><p class=""address"">Springfield, IL <span class=""zipval""><span class=""postalCode"">62702</span></span></p>" &
+                           "<h3 class=""n""><a href=""#"">Tony's</a></h3><span class=""phonetxt"">(217) 555-0101</span><a class=""url"" href=""http://directory/redirect?FL=url&amp;LOC=http://www.tonyspizza.example"">Visit Web Site</a></div>", "<h3 class=")
                        main.superpagesDetailInfo(listings, "http://directory/", "Diners", "Springfield", "IL")
                        Dim rows As DataTable = Query("select BName, Street, PhNo, Websites, City, Zip, State from MainScrapping order by rowid")
                        Assert.Equal({"Joe's Diner", "12 Main St,Suite 4", "(217) 555-0001,(217) 555-0002", "N/A", "Springfield", "62701", "IL"}, rows.Rows(0).ItemArray)
                        Assert.Equal({"Sam's", "", "(217) 555-0003", "N/A", "Springfield", "62702", "IL"}, rows.Rows(1).ItemArray)
+                       Assert.Equal({"Tony's", "http://www.tonyspizza.example"}, {CStr(rows.Rows(2)("BName")), CStr(rows.Rows(2)("Websites"))}) ' a site link outside a nowrap block
                    End Sub)
     End Sub
 
