@@ -13,13 +13,14 @@ Public Module DbOpration
     Private adp As OleDbDataAdapter
     Public dataset As DataTable
     ''' <summary>
-    ''' Runs once on first use of the module. A failed open here is ignored, and every query opens
-    ''' its own connection anyway.
+    ''' Runs once on first use of the module. The connection is only opened and closed again; a
+    ''' failed open here is ignored, and every query opens its own connection anyway.
     ''' </summary>
     Sub New()
         Try
             con = New OleDb.OleDbConnection(ConfigurationSettings.AppSettings("Connection"))
             con.Open()
+            con.Close()
 
         Catch ex As Exception
 
@@ -27,8 +28,7 @@ Public Module DbOpration
     End Sub 'Close class constructor
 
     ''' <summary>
-    ''' If the open or the command fails, the error is swallowed and the result is 0, the function's
-    ''' default value.
+    ''' If the open or the command fails, the error is passed on to the caller.
     ''' </summary>
     Public Function executenonqurey(ByVal sql As String) As Integer
         Try
@@ -38,6 +38,7 @@ Public Module DbOpration
             executenonqurey = Cmd.ExecuteNonQuery()
             con.Close()
         Catch ex As Exception
+            Throw
         Finally
             con.Close()
         End Try
@@ -57,14 +58,15 @@ Public Module DbOpration
         Catch ex As Exception
             MsgBox("Problem in datatable " & ex.Message)
         Finally
+            con.Close()
 
         End Try
         Return dataset
     End Function
 
     ''' <summary>
-    ''' Uses a local connection, so the shared con is left alone. On failure, an empty string is
-    ''' returned.
+    ''' Uses a local connection, so the shared con is left alone. A failure, or a null value, is
+    ''' passed on to the caller as an exception.
     ''' </summary>
     Public Function executescaler_str(ByVal str As String)
         Dim [Const] As New OleDb.OleDbConnection(ConfigurationSettings.AppSettings("Connection"))
@@ -77,7 +79,7 @@ Public Module DbOpration
             End If
             sdl = cmds.ExecuteScalar
         Catch ex As Exception
-
+            Throw
         Finally
             If [Const].State = ConnectionState.Open Then
                 [Const].Close()
