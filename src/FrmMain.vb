@@ -80,14 +80,14 @@ Public Class FrmMain
         GetLead(strsource1)
     End Sub
 #End Region
-#Region "GetVideoPageURL"
+#Region "GetLead"
     Public Sub GetLead(ByRef StrSource As String)
 
         Dim strVideoUrl As String = ""
         GetLeadURL(StrSource)
     End Sub
 #End Region
-#Region "GetVideoPage"
+#Region "GetLeadURL"
     Public Sub GetLeadURL(ByVal source As String)
         Dim catarray1 As New ArrayList
         catarray1.Clear()
@@ -1412,8 +1412,6 @@ loop1:
         End Try
     End Function
 #End Region
-#Region "Check Row count"
-#End Region
 #Region "btnstop_click Event"
     ''' <summary>
     ''' Only requests a stop. The run ends at its next flgStop check, which can come after the
@@ -1424,7 +1422,7 @@ loop1:
 
     End Sub
 #End Region
-#Region "btnsearch_click Event"
+#Region "btnstart_click Event"
     Private Sub BtnStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnStart.Click
         Dim registrationkey, productkey As String
         ' Reset first; otherwise a Stop from a previous run would end this run at its first
@@ -1468,7 +1466,7 @@ loop1:
     End Sub
 #End Region
 
-#Region "LoadSubCategory"
+#Region "LoadCategory"
     ''' <summary>
     ''' Builds the category tree once; later calls return while nodes exist. Parent nodes take
     ''' MainCategoryID as Name and MainCategory as Text. Children use SubCate for both, and
@@ -1638,7 +1636,7 @@ loop1:
             Next
         Next
     End Sub
-    Private Sub btnPageSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSearch.Click
+    Private Sub btnSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSearch.Click
         Dim obj As New Search
         obj.Show()
     End Sub
