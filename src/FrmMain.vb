@@ -30,7 +30,7 @@ Public Class FrmMain
     Dim flgStop As Boolean = True
     Public intsearching As Integer = 0
     Public intsearched As Integer = 0
-    Public intemailaddres As Integer = 0
+    Public intwebsite As Integer = 0
     Public totalpages As Integer = 0
     Public intphonenumber As Integer = 0
     Public intname As Integer = 0
@@ -579,7 +579,7 @@ Public Class FrmMain
             ' Counters restart for each run; intmatchlisting is set from intsearched later.
             intsearching = 0
             intsearched = 0
-            intemailaddres = 0
+            intwebsite = 0
             intphonenumber = 0
             intname = 0
             Dim strkey, suburl, pagesource, strcate(), strsuburl, slurl, strLocation, strState As String
@@ -1119,7 +1119,7 @@ loop1:
                 End If
                 ' Counts listings that have a website; the total is shown on lblwebsite.
                 If (website <> "N/A") Then
-                    intemailaddres = intemailaddres + 1
+                    intwebsite = intwebsite + 1
                 End If
                 If (cname <> "N/A" And cname <> "") Then
                     intname = intname + 1
@@ -1131,7 +1131,7 @@ loop1:
                 intsearched = intsearched + 1
                 lblsearched.Text = intsearched
                 lblname.Text = intname
-                lblwebsite.Text = intemailaddres
+                lblwebsite.Text = intwebsite
                 intmatchlisting = intsearched
                 ' Here the phone is checked against the joined e-mail list. insert1 checks again
                 ' against the website before it writes.
