@@ -1222,12 +1222,12 @@ loop1:
         End Try
     End Sub
 #End Region
-#Region "Phone regular expression"
+#Region "First regular expression match"
     ''' <summary>
     ''' A case-sensitive first match, "" when none. getPageDetails spells out letter classes like
     ''' [Aa] to match either case.
     ''' </summary>
-    Public Function phonereg(ByVal sor As String, ByVal patern As String)
+    Public Function firstMatch(ByVal sor As String, ByVal patern As String)
         Dim match As Match = Regex.Match(sor, patern)
         Return match.Value
     End Function
@@ -1262,78 +1262,73 @@ loop1:
     ''' </summary>
     Public Function getPageDetails(ByVal url As String) As ArrayList
         Try
-            Dim pageSource1, tempstr, pagestr As String
-            Dim newArrAL1, newArrAL2, newArrAL3 As ArrayList
-            Dim phno As String
-            pageSource1 = getPageSource(url)
+            Dim homeSource, aboutUrl, contactUrl As String
+            Dim emails, contactEmails, homeEmails As ArrayList
+            Dim host As String
+            homeSource = getPageSource(url)
 
-            tempstr = ""
-            pagestr = ""
-            phno = phonereg(url, "//[^/]*")
+            host = firstMatch(url, "//[^/]*")
 
-            tempstr = phonereg(phonereg(pageSource1, "<[Aa][^>]*>[Aa][Bb][Oo][Uu][Tt][^<]*</[Aa]>"), "[Hh][Rr][Ee][Ff]=""[^""]*")
-            pagestr = phonereg(phonereg(pageSource1, "<[Aa][^>]*>[Cc][Oo][Nn][Tt][Aa][Cc][Tt][^<]*</[Aa]>"), "[Hh][Rr][Ee][Ff]=""[^""]*")
+            aboutUrl = firstMatch(firstMatch(homeSource, "<[Aa][^>]*>[Aa][Bb][Oo][Uu][Tt][^<]*</[Aa]>"), "[Hh][Rr][Ee][Ff]=""[^""]*")
+            contactUrl = firstMatch(firstMatch(homeSource, "<[Aa][^>]*>[Cc][Oo][Nn][Tt][Aa][Cc][Tt][^<]*</[Aa]>"), "[Hh][Rr][Ee][Ff]=""[^""]*")
 
 
-            tempstr = Regex.Replace(tempstr, "[Hh][Rr][Ee][Ff]=""", "")
-            pagestr = Regex.Replace(pagestr, "[Hh][Rr][Ee][Ff]=""", "")
+            aboutUrl = Regex.Replace(aboutUrl, "[Hh][Rr][Ee][Ff]=""", "")
+            contactUrl = Regex.Replace(contactUrl, "[Hh][Rr][Ee][Ff]=""", "")
 
-            If tempstr.StartsWith("http") Then
-                tempstr = tempstr
-            ElseIf tempstr.StartsWith("/") Then
-                If phno <> "" Then
-                    tempstr = "http:" & phno & tempstr
+            If aboutUrl.StartsWith("http") Then
+                ' Already a full address.
+            ElseIf aboutUrl.StartsWith("/") Then
+                If host <> "" Then
+                    aboutUrl = "http:" & host & aboutUrl
                 Else
-                    tempstr = url
+                    aboutUrl = url
                 End If
-            ElseIf (tempstr.StartsWith("www")) Then
-                tempstr = "http://" & tempstr
+            ElseIf (aboutUrl.StartsWith("www")) Then
+                aboutUrl = "http://" & aboutUrl
             Else
-                If tempstr <> "" Then
-                    tempstr = "http:" & phno & "/" & tempstr
+                If aboutUrl <> "" Then
+                    aboutUrl = "http:" & host & "/" & aboutUrl
                 End If
             End If
 
-            If pagestr.StartsWith("http") Then
-                pagestr = pagestr
-            ElseIf pagestr.StartsWith("/") Then
-                If (phno <> "") Then
-                    pagestr = "http:" & phno & pagestr
+            If contactUrl.StartsWith("http") Then
+                ' Already a full address.
+            ElseIf contactUrl.StartsWith("/") Then
+                If (host <> "") Then
+                    contactUrl = "http:" & host & contactUrl
                 Else
-                    pagestr = url
+                    contactUrl = url
                 End If
-            ElseIf pagestr.StartsWith("www") Then
-                pagestr = "http://" & pagestr
+            ElseIf contactUrl.StartsWith("www") Then
+                contactUrl = "http://" & contactUrl
             Else
-                If pagestr <> "" Then
-                    pagestr = "http:" & phno & "/" & pagestr
+                If contactUrl <> "" Then
+                    contactUrl = "http:" & host & "/" & contactUrl
                 End If
             End If
 
-            Dim pagesource3, pagesource2 As String
-            pagesource3 = ""
+            Dim aboutSource, contactSource As String
+            aboutSource = ""
 
-            If tempstr <> "" Then
-                pagesource3 = getPageSource(tempstr)
+            If aboutUrl <> "" Then
+                aboutSource = getPageSource(aboutUrl)
             End If
-            pagesource2 = ""
-            If pagestr <> "" Then
-                pagesource2 = getPageSource(pagestr)
+            contactSource = ""
+            If contactUrl <> "" Then
+                contactSource = getPageSource(contactUrl)
             End If
-            newArrAL1 = New ArrayList
-            newArrAL2 = New ArrayList
-            newArrAL3 = New ArrayList
             ' Order here fixes the order of the result: about page, contact page, home page.
-            newArrAL1 = findEmailAddress(pagesource3)
-            newArrAL2 = findEmailAddress(pagesource2)
-            newArrAL3 = findEmailAddress(pageSource1)
-            For i As Integer = 0 To newArrAL2.Count - 1
-                newArrAL1.Add(newArrAL2.Item(i))
+            emails = findEmailAddress(aboutSource)
+            contactEmails = findEmailAddress(contactSource)
+            homeEmails = findEmailAddress(homeSource)
+            For i As Integer = 0 To contactEmails.Count - 1
+                emails.Add(contactEmails.Item(i))
             Next
-            For j As Integer = 0 To newArrAL3.Count - 1
-                newArrAL1.Add(newArrAL3.Item(j))
+            For j As Integer = 0 To homeEmails.Count - 1
+                emails.Add(homeEmails.Item(j))
             Next
-            Return newArrAL1
+            Return emails
         Catch ex As Exception
         End Try
     End Function
