@@ -960,7 +960,7 @@ loop1:
     Public Sub superpagesDetailInfo(ByRef restarr As String(), ByRef siteurl As String, ByRef strCategory As String, ByRef strLocation As String, ByRef strState As String)
         Try
             For i As Integer = 1 To restarr.Length - 1
-                Dim phnoarr(), phno, fax, cname, street, website, tempstr, tampstr1 As String
+                Dim phnoarr(), phno, fax, cname, street, website, emails As String
                 phnoarr = Nothing
                 phno = ""
                 fax = ""
@@ -968,8 +968,7 @@ loop1:
                 street = ""
                 website = ""
                 Dim emailarray As New ArrayList
-                tempstr = ""
-                tampstr1 = ""
+                emails = ""
                 Dim city As String = ""
                 Dim pagesource As String = ""
 
@@ -1067,8 +1066,6 @@ loop1:
                     Exit Sub
                 End If
                 Dim itemArr() As String = Nothing
-                Dim templink As String = ""
-                templink = getSubString(restarr(i), "<div class=""lstlnks"">", "<div class=""lstlnks"">")
                 itemArr = getArray1(restarr(i), "<div style=""white-space: nowrap;"">")
                 If itemArr.Length = 3 Then
                     website = getSubString(itemArr(2), ">", "</a>")
@@ -1080,7 +1077,6 @@ loop1:
                 website = website.Substring(website.LastIndexOf(">") + 1).Trim
                 website = replaceStr(website)
                 If (website = "Visit Web Site") Then
-                    Dim strcheck As String = ""
                     website = getSubString(If(itemArr.Length = 1, itemArr(0), itemArr(1)), "<a class=""url""", "http:")
                     website = replaceStr(website)
                 End If
@@ -1097,12 +1093,12 @@ loop1:
                 If (website <> "") Then
                     emailarray = getPageDetails(website)
                     For email As Integer = 0 To emailarray.Count - 1
-                        Dim myvar2 = LCase(tampstr1).Contains(LCase(emailarray.Item(email)))
-                        If myvar2 = False Then
-                            tampstr1 += "," & emailarray(email)
+                        Dim listed = LCase(emails).Contains(LCase(emailarray.Item(email)))
+                        If listed = False Then
+                            emails += "," & emailarray(email)
                         End If
                     Next
-                    tampstr1 = tampstr1.TrimStart(",")
+                    emails = emails.TrimStart(",")
                 End If
                 If flgStop = False Then
                     rtburl.Text = "Process Stoped!!"
@@ -1114,8 +1110,8 @@ loop1:
                 End If
                 ' "N/A" is the missing-value marker throughout, and checkForDuplicate branches on
                 ' it.
-                If tampstr1 = "" Then
-                    tampstr1 = "N/A"
+                If emails = "" Then
+                    emails = "N/A"
                 End If
                 ' Counts listings that have a website; the total is shown on lblwebsite.
                 If (website <> "N/A") Then
@@ -1135,7 +1131,7 @@ loop1:
                 intmatchlisting = intsearched
                 ' Here the phone is checked against the joined e-mail list. insert1 checks again
                 ' against the website before it writes.
-                If (checkForDuplicate(phno, tampstr1) > 0) Then
+                If (checkForDuplicate(phno, emails) > 0) Then
                 Else
                     If ScrapModule.trialflag = True Then
                         ' intmatchlisting follows intsearched, which counts every listing read
@@ -1151,11 +1147,11 @@ loop1:
                             MessageBox.Show("This is Trial Version mode.", "Postcard Lead Generator", MessageBoxButtons.OK)
                             flgStop = False
                         Else
-                            Call insert1(phno, tampstr1, cname, siteurl, fax, street, city, state, zipcode, website, strCategory, strLocation, strState)
+                            Call insert1(phno, emails, cname, siteurl, fax, street, city, state, zipcode, website, strCategory, strLocation, strState)
                         End If
 
                     Else
-                        Call insert1(phno, tampstr1, cname, siteurl, fax, street, city, state, zipcode, website, strCategory, strLocation, strState)
+                        Call insert1(phno, emails, cname, siteurl, fax, street, city, state, zipcode, website, strCategory, strLocation, strState)
                     End If
                 End If
                 If (flgStop = False) Then
@@ -1217,7 +1213,6 @@ loop1:
             objcmd.ExecuteNonQuery()
             objcon.Close()
         Catch ex As Exception
-            Dim MyErr As Exception = ex
             objcon.Close()
         End Try
     End Sub
