@@ -582,20 +582,14 @@ Public Class FrmMain
             intwebsite = 0
             intphonenumber = 0
             intname = 0
-            Dim strkey, suburl, pagesource, strcate(), strsuburl, slurl, strLocation, strState As String
+            Dim strkey, suburl, pagesource, listings(), strCity, strState As String
             Dim catarray As New ArrayList
             Dim locarray As New ArrayList
-            Dim strcate1, strlocation1 As New ArrayList
             suburl = ""
             pagesource = ""
-            strcate = Nothing
-            strsuburl = ""
-            slurl = ""
-            catarray = New ArrayList
-            locarray = New ArrayList
-            strcate1 = New ArrayList
-            strlocation1 = New ArrayList
-            strLocation = ""
+            listings = Nothing
+            strCity = ""
+            strState = ""
             If Keyword <> "" Then
                 strkey = Keyword.Trim
             Else
@@ -607,7 +601,6 @@ Public Class FrmMain
                 Dim strconstring As String = Application.StartupPath & "\PostCard.mdb"
                 Application.DoEvents()
                 Dim strCon As String = "Provider=Microsoft.Jet.OLEDB.4.0;data source=" & strconstring
-                Dim objcon As New OleDb.OleDbConnection(strCon)
                 Dim DS As New DataSet
                 Dim DMview As New OleDb.OleDbDataAdapter(cmdText, strCon)
                 DMview.Fill(DS)
@@ -615,15 +608,14 @@ Public Class FrmMain
                 If IsNothing(CIDTable) Then
                     Exit Sub
                 End If
-                strLocation = ""
+                strState = ""
                 For i As Integer = 0 To CIDTable.Rows.Count - 1
-                    slurl = CIDTable.Rows(i)(0).ToString().Trim()
-                    strLocation = CIDTable.Rows(i)(1).ToString().Trim()
-                    slurl = slurl.Trim
+                    strCity = CIDTable.Rows(i)(0).ToString().Trim()
+                    strState = CIDTable.Rows(i)(1).ToString().Trim()
                     ' The keyword goes in as typed after trimming; unlike the category branch,
                     ' spaces are not turned into "+". Every MstLocation row is searched, paired
                     ' with its state's short name.
-                    suburl = "http://yellowpages.superpages.com/listings.jsp?C=" & strkey & "&OO=1&STYPE=S&F=1&L=" & slurl & "+" & strLocation.Trim & "&EG=2&paging=1&MCBP=true"
+                    suburl = "http://yellowpages.superpages.com/listings.jsp?C=" & strkey & "&OO=1&STYPE=S&F=1&L=" & strCity & "+" & strState.Trim & "&EG=2&paging=1&MCBP=true"
                     rtburl.Text = "Currently processing :" & suburl
                     If (flgStop = False) Then
                         rtburl.Text = "Process Stoped!!"
@@ -673,17 +665,15 @@ Public Class FrmMain
                         End If
                         ' Splits on each listing heading. Element 0 is the text before the first
                         ' heading, and superpagesDetailInfo skips it.
-                        strcate = getArray1(detailinformation, "<h3 class=")
-                        ' slurl is the city and strLocation the state short name; they are stored
-                        ' in the Location and State columns.
-                        superpagesDetailInfo(strcate, suburl, strkey, slurl, strLocation)
-                        Dim strpageno, aurl, countpageno, urlpageno, strsource, strend As String
+                        listings = getArray1(detailinformation, "<h3 class=")
+                        ' The city is stored in the Location column and the state short name in
+                        ' State.
+                        superpagesDetailInfo(listings, suburl, strkey, strCity, strState)
+                        Dim countpageno, urlpageno, strsource As String
                         Dim j As Integer
-                        strpageno = ""
                         countpageno = ""
                         urlpageno = ""
                         j = 15
-                        aurl = ""
                         ' The total result count sits between these two markers; replaceStr trims
                         ' it and strips tags.
                         strsource = getSubString(pagesource, "<span class=""lgtxt"">", "Results found for")
@@ -745,12 +735,12 @@ Public Class FrmMain
                             If pagesource.Contains("<b>All&nbsp;Listings</b>") Then
                                 detailinformation1 = pagesource.Substring(pagesource.IndexOf("<b>All&nbsp;Listings</b>") + "<b>All&nbsp;Listings</b>".Length)
                             End If
-                            strcate = getArray1(detailinformation1, "<h3 class=")
+                            listings = getArray1(detailinformation1, "<h3 class=")
                             If (flgStop = False) Then
                                 rtburl.Text = "Process Stoped!!"
                                 Exit Sub
                             End If
-                            superpagesDetailInfo(strcate, urlpageno, strkey, slurl, strLocation)
+                            superpagesDetailInfo(listings, urlpageno, strkey, strCity, strState)
                             j = j + 15
                             If (flgStop = False) Then
                                 rtburl.Text = "Process Stoped!!"
@@ -764,8 +754,6 @@ loop1:
             Else
                 catarray = GetCheck(trvcategories.Nodes)
                 locarray = GetCheck(trvlocation.Nodes)
-                strcate1 = GetCheckname(trvcategories.Nodes)
-                strlocation1 = GetCheckname(trvlocation.Nodes)
                 If catarray.Count = 0 Then
                     MessageBox.Show("Please Select Categories")
                     Exit Sub
@@ -774,19 +762,18 @@ loop1:
                         MessageBox.Show("Please Select location")
                         Exit Sub
                     Else
-                        strLocation = ""
+                        strState = ""
                         For i As Integer = 0 To locarray.Count - 1
                             ' GetCheck lists a state node before its children, checked or not when
                             ' a city under it is. A two-character Name, the state's sStateName,
-                            ' therefore sets strLocation for the city nodes that follow it.
+                            ' therefore sets strState for the city nodes that follow it.
                             If (locarray(i).ToString().Trim.Length = 2) Then
-                                strLocation = locarray(i).ToString().Trim
+                                strState = locarray(i).ToString().Trim
                             End If
-                            slurl = locarray(i).ToString().Trim
+                            strCity = locarray(i).ToString().Trim
                             ' Only names longer than two characters are searched; state short
                             ' names are passed over.
-                            If slurl.ToString().Trim.Length > 2 Then
-                                slurl = slurl.Trim
+                            If strCity.Length > 2 Then
                                 For j As Integer = 0 To catarray.Count - 1
                                     If catarray(j) <> "" Then
                                         strkey = catarray(j)
@@ -797,7 +784,7 @@ loop1:
                                         ' are searched.
                                         If Not IsNumeric(strkey) Then
 
-                                            suburl = "http://yellowpages.superpages.com/listings.jsp?C=" & strkey & "&OO=1&STYPE=S&F=1&L=" & slurl & "+" & strLocation & "&EG=2&paging=1&MCBP=true"
+                                            suburl = "http://yellowpages.superpages.com/listings.jsp?C=" & strkey & "&OO=1&STYPE=S&F=1&L=" & strCity & "+" & strState & "&EG=2&paging=1&MCBP=true"
                                             rtburl.Text = "Currently processing :" & suburl
                                             If (flgStop = False) Then
                                                 rtburl.Text = "Process Stoped!!"
@@ -839,17 +826,15 @@ loop1:
                                                 If pagesource.Contains("<b>All&nbsp;Listings</b>") Then
                                                     detailinformation = pagesource.Substring(pagesource.IndexOf("<b>All&nbsp;Listings</b>") + "<b>All&nbsp;Listings</b>".Length)
                                                 End If
-                                                strcate = getArray1(detailinformation, "<h3 class=")
+                                                listings = getArray1(detailinformation, "<h3 class=")
                                                 ' Same argument order as the keyword branch: city
                                                 ' into Location, state short name into State.
-                                                superpagesDetailInfo(strcate, suburl, strkey, slurl, strLocation)
-                                                Dim strpageno, aurl, countpageno, urlpageno, strsource, strend As String
+                                                superpagesDetailInfo(listings, suburl, strkey, strCity, strState)
+                                                Dim countpageno, urlpageno, strsource As String
                                                 Dim j1 As Integer
-                                                strpageno = ""
                                                 countpageno = ""
                                                 urlpageno = ""
                                                 j1 = 15
-                                                aurl = ""
                                                 strsource = getSubString(pagesource, "<span class=""lgtxt"">", "Results found for")
                                                 strsource = replaceStr(strsource)
                                                 If strsource = "" Then
@@ -902,8 +887,8 @@ loop1:
                                                     If pagesource.Contains("<b>All&nbsp;Listings</b>") Then
                                                         detailinformation1 = pagesource.Substring(pagesource.IndexOf("<b>All&nbsp;Listings</b>") + "<b>All&nbsp;Listings</b>".Length)
                                                     End If
-                                                    strcate = getArray1(detailinformation1, "<h3 class=")
-                                                    superpagesDetailInfo(strcate, urlpageno, strkey, slurl, strLocation)
+                                                    listings = getArray1(detailinformation1, "<h3 class=")
+                                                    superpagesDetailInfo(listings, urlpageno, strkey, strCity, strState)
                                                     j1 = j1 + 15
                                                     If (flgStop = False) Then
                                                         rtburl.Text = "Process Stoped!!"
