@@ -66,59 +66,29 @@ Public Class FrmMain
 #Region "GetPageSource"
     Public Sub StartScrapping(ByRef strURL As String)
         Dim strsource As String = ""
-        Dim actualsite As String = ""
-        Dim counturl As String = ""
-        Dim strsiteurl As String = ""
-        Dim strsitepage As String = ""
-
-        Dim catarray As New ArrayList
         strsource = getPageSource(strURL)
-        Dim strsource1 As String
-        strsource1 = ""
-        strsource1 = strsource
 
-        GetLead(strsource1)
+        GetLead(strsource)
     End Sub
 #End Region
 #Region "GetLead"
     Public Sub GetLead(ByRef StrSource As String)
-
-        Dim strVideoUrl As String = ""
         GetLeadURL(StrSource)
     End Sub
 #End Region
 #Region "GetLeadURL"
     Public Sub GetLeadURL(ByVal source As String)
-        Dim catarray1 As New ArrayList
-        catarray1.Clear()
-        Dim price As String
-        price = ""
-        Dim strPageNo As String = ""
         ' One pass per resimg block. A parse failure inside a pass is swallowed and the loop moves
         ' on.
-        Dim VideoCount As Integer = System.Text.RegularExpressions.Regex.Matches(source, "<div class=""resimg"">").Count
-        Dim strSource1 As String = source
-        Dim VideoPage As String = ""
-        For i As Integer = 0 To VideoCount - 1
-            Dim instructor As String = ""
-            price = ""
+        Dim listingCount As Integer = System.Text.RegularExpressions.Regex.Matches(source, "<div class=""resimg"">").Count
+        Dim listingPage As String = ""
+        For i As Integer = 0 To listingCount - 1
             Dim i1, i2, i3, i4, i5, i6, i7 As String
             Try
-                VideoPage = ""
-                instructor = ""
-                VideoPage = strSource1.Substring(0, strSource1.IndexOf("</script>") + "</script>".Length)
-                Dim phoneno As String = ""
-                Dim fax As String = ""
-                Dim street As String = ""
-                Dim city As String = ""
-                Dim state As String = ""
-                Dim zip As String = ""
-                Dim URL As String = ""
-                Dim title As String = ""
+                listingPage = source.Substring(0, source.IndexOf("</script>") + "</script>".Length)
 
-                price = ""
-                i4 = VideoPage.Substring(VideoPage.IndexOf("<TD class=SRC>") + "<TD class=SRC>".Length)
-                VideoPage = i4
+                i4 = listingPage.Substring(listingPage.IndexOf("<TD class=SRC>") + "<TD class=SRC>".Length)
+                listingPage = i4
                 If (i4.IndexOf("<BR><A") <> -1) Then
                     i3 = i4.Substring(i4.IndexOf("<BR><A") + "<BR><A".Length)
                     i3 = i3.Substring(0, i3.IndexOf(">"))
@@ -139,13 +109,13 @@ Public Class FrmMain
                     i4 = i4.Substring(0, i4.IndexOf("<"))
                     i4 = replaceTag(i4)
                 End If
-                i5 = VideoPage.Substring(VideoPage.IndexOf("<TD class=SRC>") + "<TD class=SRC>".Length)
-                VideoPage = i5
+                i5 = listingPage.Substring(listingPage.IndexOf("<TD class=SRC>") + "<TD class=SRC>".Length)
+                listingPage = i5
                 i5 = i5.Substring(0, i5.IndexOf("</TD>"))
                 i5 = replaceTag(i5)
 
-                i2 = VideoPage.Substring(VideoPage.IndexOf("<TD class=SRC>") + "<TD class=SRC>".Length)
-                VideoPage = i2
+                i2 = listingPage.Substring(listingPage.IndexOf("<TD class=SRC>") + "<TD class=SRC>".Length)
+                listingPage = i2
                 If (i2.IndexOf("</A>") <> -1) Then
                     If (i2.IndexOf("<BR>") <> -1) Then
                         i1 = i2.Substring(i2.IndexOf("<BR>") + "<BR>".Length)
@@ -166,7 +136,7 @@ Public Class FrmMain
                     i2 = i2.Substring(0, i2.IndexOf("<"))
                     i2 = replaceTag(i2)
                 End If
-                i6 = VideoPage.Substring(VideoPage.IndexOf("<TD class=SRC>") + "<TD class=SRC>".Length)
+                i6 = listingPage.Substring(listingPage.IndexOf("<TD class=SRC>") + "<TD class=SRC>".Length)
                 i6 = i6.Substring(0, i6.IndexOf("</TD>"))
                 i6 = replaceTag(i6)
 
@@ -1457,7 +1427,6 @@ loop1:
             Dim strconstring As String = Application.StartupPath & "\PostCard.mdb"
             Application.DoEvents()
             Dim strCon As String = "Provider=Microsoft.Jet.OLEDB.4.0;data source=" & strconstring
-            Dim objcon As New OleDb.OleDbConnection(strCon)
             Dim DS As New DataSet
             Dim DMview As New OleDb.OleDbDataAdapter(cmdText, strCon)
             DMview.Fill(DS)
@@ -1482,7 +1451,6 @@ loop1:
                     "FROM MstCategory, " & _
                     "MstMainCategory " & _
                     "where MstMainCategory.MainCategoryID=MstCategory.MainCate and MstCategory.MainCate=" & CIDTable.Rows(i)(0).ToString() & ""
-                Dim objcon1 As New OleDb.OleDbConnection(strCon)
                 Dim DS1 As New DataSet
                 Dim DMview1 As New OleDb.OleDbDataAdapter(cmdText1, strCon)
                 DMview1.Fill(DS1)
@@ -1518,7 +1486,6 @@ loop1:
             Dim strconstring As String = Application.StartupPath & "\PostCard.mdb"
             Application.DoEvents()
             Dim strCon As String = "Provider=Microsoft.Jet.OLEDB.4.0;data source=" & strconstring
-            Dim objcon As New OleDb.OleDbConnection(strCon)
             Dim DS As New DataSet
             Dim DMview As New OleDb.OleDbDataAdapter(cmdText, strCon)
             DMview.Fill(DS)
@@ -1544,7 +1511,6 @@ loop1:
                     "FROM MstLocation " & _
                     "INNER JOIN MstState ON (MstLocation.StateID = MstState.StateID) " & _
                     "where MstLocation.StateID=" & CIDTable.Rows(i)(0).ToString() & ""
-                Dim objcon1 As New OleDb.OleDbConnection(strCon)
                 Dim DS1 As New DataSet
                 Dim DMview1 As New OleDb.OleDbDataAdapter(cmdText1, strCon)
                 DMview1.Fill(DS1)
