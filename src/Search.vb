@@ -13,16 +13,7 @@ Public Class Search
         Try
             Dim objDS As New DsLabel()
             Dim objRow As DataRow
-            Dim objTable As New DataTable()
             If dsSearch.Tables.Count > 0 Then
-                objTable.Columns.Add("Name")
-                objTable.Columns.Add("Address")
-                objTable.Columns.Add("City")
-                objTable.Columns.Add("Zip")
-                objTable.Columns.Add("State")
-                objTable.Columns.Add("PhoneNo")
-                objTable.Columns.Add("Website")
-
                 For i As Integer = 0 To dsSearch.Tables(0).Rows.Count - 1
                     objRow = objDS.DsLbl.NewRow
                     ' Indexes follow the SELECT column order: 0 Keyword, 1 Name, 2 Address, 3
@@ -50,7 +41,7 @@ Public Class Search
                 End With
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -92,7 +83,7 @@ Public Class Search
 
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -111,7 +102,7 @@ Public Class Search
     Private Sub BtnSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSearch.Click
         Dim connectionString As String
         Dim strSQL As String = ""
-        Dim speciality As String = ""
+        Dim whereClause As String = ""
         Dim parameterValues As New List(Of String)
 
         If txtCategory.Text.Trim = "" And txtLocation.Text.Trim = "" Then
@@ -119,70 +110,64 @@ Public Class Search
             Exit Sub
         End If
 
-        speciality = ""
         dsSearch = New DataSet()
         If txtCategory.Text.Trim <> "" Then
             ' Spaces become wildcards, so the words must appear in order with anything between
             ' them: "pizza shop" is searched as "%pizza%shop%". This rewrites the text box itself,
             ' which is cleared after the search.
             txtCategory.Text = txtCategory.Text.Replace(" ", "%")
-            speciality = "[Category] like ? "
+            whereClause = "[Category] like ? "
             parameterValues.Add("%" & txtCategory.Text.Trim & "%")
         Else
-            speciality = ""
+            whereClause = ""
         End If
         If txtLocation.Text.Trim <> "" Then
-            If speciality <> "" Then
-                speciality = speciality & " And "
+            If whereClause <> "" Then
+                whereClause = whereClause & " And "
             Else
 
             End If
             ' A numeric entry gets no wildcards, so LIKE matches the whole zip only: "9021" does
             ' not find "90210".
             If IsNumeric(txtLocation.Text.Trim) = True Then
-                speciality = speciality & " [Zip] like ?"
+                whereClause = whereClause & " [Zip] like ?"
                 parameterValues.Add(txtLocation.Text.Trim())
 
             Else
-                speciality = speciality & " [Location] like ?"
+                whereClause = whereClause & " [Location] like ?"
                 parameterValues.Add("%" & txtLocation.Text.Trim() & "%")
 
             End If
         End If
         If chkaddress.Checked = True Then
-            If speciality <> "" Then
-                speciality = speciality & " And "
+            If whereClause <> "" Then
+                whereClause = whereClause & " And "
             Else
 
             End If
             ' Rows whose street holds the placeholder 'N/A' are left out.
-            speciality = speciality & " Street <> 'N/A' "
+            whereClause = whereClause & " Street <> 'N/A' "
 
         End If
-        strSQL = "SELECT MainScrapping.Category as Keyword, MainScrapping.BName as [Name], MainScrapping.Street as Address,MainScrapping.City as City,MainScrapping.Zip as Zip,MainScrapping.State as State, MainScrapping.PhNo as PhoneNo, MainScrapping.Websites as Website FROM MainScrapping where " & speciality
+        strSQL = "SELECT MainScrapping.Category as Keyword, MainScrapping.BName as [Name], MainScrapping.Street as Address,MainScrapping.City as City,MainScrapping.Zip as Zip,MainScrapping.State as State, MainScrapping.PhNo as PhoneNo, MainScrapping.Websites as Website FROM MainScrapping where " & whereClause
         Dim ApplicationPath As String = Application.StartupPath
         ApplicationPath = ApplicationPath & "\PostCard.mdb"
         ' Lets the form repaint before Fill blocks the UI thread.
         Application.DoEvents()
         connectionString = "Provider=Microsoft.Jet.OLEDB.4.0;data source=" & ApplicationPath
-        Dim myOleDbConnection As New System.Data.OleDb.OleDbConnection(connectionString)
 
         Dim myOleDbAdapter2 As New System.Data.OleDb.OleDbDataAdapter(strSQL, connectionString)
         ' OLE DB binds ? placeholders by position, not by name, so values must be added in the
-        ' same order their conditions appear in speciality: category first, then zip or location.
+        ' same order their conditions appear in whereClause: category first, then zip or location.
         For Each parameterValue As String In parameterValues
             myOleDbAdapter2.SelectCommand.Parameters.AddWithValue("?", parameterValue)
         Next
         myOleDbAdapter2.Fill(dsSearch)
         Try
             dgGridMain.DataSource = dsSearch.Tables(0)
-            speciality = ""
-            strSQL = ""
             txtCategory.Text = ""
             txtLocation.Text = ""
         Catch ex As Exception
-            speciality = ""
-            strSQL = ""
             txtCategory.Text = ""
             txtLocation.Text = ""
         End Try
