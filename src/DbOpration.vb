@@ -69,23 +69,23 @@ Public Module DbOpration
     ''' passed on to the caller as an exception.
     ''' </summary>
     Public Function executescaler_str(ByVal str As String)
-        Dim [Const] As New OleDb.OleDbConnection(ConfigurationSettings.AppSettings("Connection"))
-        Dim sdl As String = ""
-        Dim cmds As New OleDbCommand(str, [Const])
+        Dim localCon As New OleDb.OleDbConnection(ConfigurationSettings.AppSettings("Connection"))
+        Dim value As String = ""
+        Dim cmds As New OleDbCommand(str, localCon)
         cmds.CommandType = CommandType.Text
         Try
-            If [Const].State = ConnectionState.Closed Then
-                [Const].Open()
+            If localCon.State = ConnectionState.Closed Then
+                localCon.Open()
             End If
-            sdl = cmds.ExecuteScalar
+            value = cmds.ExecuteScalar
         Catch ex As Exception
             Throw
         Finally
-            If [Const].State = ConnectionState.Open Then
-                [Const].Close()
+            If localCon.State = ConnectionState.Open Then
+                localCon.Close()
             End If
         End Try
-        Return sdl
+        Return value
     End Function
     Public Function getprocuctkey()
         Try

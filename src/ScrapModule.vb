@@ -1,15 +1,15 @@
 Module ScrapModule
-    Public strSiteName As String ' ‘This variable holds the ‘SITE NAME
+    Public strSiteName As String ' This variable holds the site name
     Public filePath As String
-    Public elementName As String ‘Contains Element Name
+    Public elementName As String ' Contains the element name
     Public trialflag As Boolean
     Sub main()
         strSiteName = "PostCardLeadScraper"
-        '‘Path of MyDocument
+        ' Path of My Documents
         filePath = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
 
         elementName = "PostCardLeadScraper"
-        ‘Load the form
+        ' Load the form
 
         Dim mainForm As New FrmMain
         ' Blocks until FrmMain closes, and the globals above are set before any form code runs.
