@@ -154,12 +154,12 @@ Public Class FrmMain
         Next
     End Sub
 #End Region
-#Region "InsertintoDatabase"
+#Region "Insert into MstLocation"
     ''' <summary>
     ''' Single quotes in the name become double quotes before the insert. Values bind by position to
     ''' the three ? markers.
     ''' </summary>
-    Public Sub insertIntoUserInfo(ByVal LocationName As String, ByVal StateID As Integer, ByVal LocationURL As String)
+    Public Sub insertIntoLocation(ByVal LocationName As String, ByVal StateID As Integer, ByVal LocationURL As String)
         Dim ObjCon As New OleDb.OleDbConnection
         Try
             LocationName = LocationName.Replace("'", """")
