@@ -1602,21 +1602,6 @@ loop1:
         Next
         Return catarray
     End Function
-    ''' <summary>
-    ''' Returns Text for checked top-level nodes, but the recursion goes through GetCheck, so deeper
-    ''' levels contribute Name.
-    ''' </summary>
-    Private Function GetCheckname(ByVal node As TreeNodeCollection) As ArrayList
-        Dim catarray As New ArrayList
-        For Each aTreeNode As TreeNode In node
-            If aTreeNode.Checked Then
-
-                catarray.Add(aTreeNode.Text)
-            End If
-            catarray.AddRange(GetCheck(aTreeNode.Nodes))
-        Next
-        Return catarray
-    End Function
     Private Sub trvcategories_AfterCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles trvcategories.AfterCheck
         ' Checking or unchecking a node cascades to its subtree. Each child change raises
         ' AfterCheck again, which repeats the cascade below that child.
